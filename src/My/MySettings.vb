@@ -48,4 +48,14 @@ Namespace My
             End Get
         End Property
     End Class
+    
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _
+    Friend Module MySettingsProperty
+        
+        Friend ReadOnly Property Settings() As Global.StartQL.My.MySettings
+            Get
+                Return Global.StartQL.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace

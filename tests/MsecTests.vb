@@ -1,0 +1,23 @@
+Imports Xunit
+
+Public Class MsecTests
+
+    <Fact>
+    Public Sub BuildTimeStrGivesHoursMinutesSecondsAndMilliseconds()
+        Assert.Equal("01:02:03.456", BuildTimeStr(3723456))
+        Assert.Equal("00:01:01.005", BuildTimeStr(61005))
+    End Sub
+
+    <Fact>
+    Public Sub TimeDiffCountsAMarkLaterThanNowAsZero()
+        Assert.Equal(0L, TimeDiff(gClock() + 100000))
+    End Sub
+
+    <Fact>
+    Public Sub MsecDelayWaitsAtLeastTheGivenTime()
+        Dim watch = Stopwatch.StartNew()
+        msecDelay(200)
+        ' GetTickCount counts whole milliseconds, so the wait may start up to one before the watch.
+        Assert.True(watch.Elapsed.TotalMilliseconds >= 199)
+    End Sub
+End Class
