@@ -14,8 +14,8 @@ Module Msec
     Public Function TimeDiff(ByVal Mark1 As Long) As Long
         'Finds the difference between given stop watch val & current time
         If Mark1 > gClock() Then
-            ' A mark later than now, as after the counter wraps, counts as zero elapsed.
-            TimeDiff = 0
+            ' A mark later than now was taken before the counter wrapped to zero.
+            TimeDiff = gClock() + 4294967296 - Mark1
         Else
             TimeDiff = gClock() - Mark1
         End If

@@ -9,8 +9,10 @@ Public Class MsecTests
     End Sub
 
     <Fact>
-    Public Sub TimeDiffCountsAMarkLaterThanNowAsZero()
-        Assert.Equal(0L, TimeDiff(gClock() + 100000))
+    Public Sub TimeDiffCountsOnAcrossTheCounterWrap()
+        ' A mark at the last tick before the wrap: now is the ticks after it, plus one.
+        Dim before = gClock()
+        Assert.InRange(TimeDiff(UInteger.MaxValue), before + 1, gClock() + 1)
     End Sub
 
     <Fact>
